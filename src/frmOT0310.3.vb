@@ -288,9 +288,8 @@ Partial Public Class frmOT0310
             Case Keys.F9
 
                 If Me.btn09.Visible = True Then
-                    ' F9 goes straight to the preview, without the confirmation dialog that the
-                    ' preview button shows.
-                    Call PrintExecute(True)        'プレビュー
+                    ' F9 shows the same confirmation dialog as the preview button.
+                    Call btn09_Click(sender, e1)    'プレビュー
                 End If
 
             Case Keys.F11

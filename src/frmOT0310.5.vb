@@ -52,10 +52,10 @@ Partial Public Class frmOT0310
         L_Index = mrsMEISAI.ActiveMRowIndex
         blnMaeValue = False
 
-        ' Only a move to the previous cell, or a value just placed from the selection window,
-        ' leaves blnMaeValue False and lets the cell be checked. A nonzero result cancels the move
-        ' and keeps the cursor in the cell.
-        If e.MoveStatus <> GrapeCity.Win.ElTabelle.MoveStatus.MoveCellToPrevious Then
+        ' A move to the previous cell sets blnMaeValue and passes unchecked; any other move, or a
+        ' value just placed from the selection window, checks the cell. A nonzero result cancels
+        ' the move and keeps the cursor in the cell.
+        If e.MoveStatus = GrapeCity.Win.ElTabelle.MoveStatus.MoveCellToPrevious Then
             blnMaeValue = True
         End If
         If mblnFromSelectWindow Then
@@ -94,8 +94,8 @@ Partial Public Class frmOT0310
         Dim strHIDUKE As String = ""
 
         ' When the flag is True every check is skipped and 0 is returned. LeaveCell passes True
-        ' for any move except to the previous cell, so a cell is validated only on a backward move
-        ' or right after a pick from the selection window.
+        ' only for a move to the previous cell, so a cell is validated on a forward move or right
+        ' after a pick from the selection window.
         If bln矢印key Then Return 0
         Select Case mrsMEISAI.ActiveCellKey
             Case Is = "JAN"
