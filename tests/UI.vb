@@ -79,7 +79,12 @@ Friend Module UI
                                        done.Add(f)
                                        Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                        If fi IsNot Nothing Then msgs.Add(CStr(fi.GetValue(f)))
-                                       If todo.Count > 0 Then todo.Dequeue()(f) Else f.Close()
+                                       Try
+                                           If todo.Count > 0 Then todo.Dequeue()(f) Else f.Close()
+                                       Catch ex As Exception
+                                           Console.Error.WriteLine(ex)
+                                           f.Close()
+                                       End Try
                                    End If
                                Next
                            End Sub
