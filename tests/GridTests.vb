@@ -1,38 +1,9 @@
 Imports System.IO
-Imports GrapeCity.Win.ElTabelle
 
 ' Jobs 3 to 9, 13 and 15: typed rows, product search, date cells, row exclusion, CSV import,
 ' extract, calendar, clear, keys and guidance.
 Public Class GridTests
-    Implements IDisposable
-
-    Private ReadOnly frm As frmOT0310
-    Private ReadOnly g As MultiRowSheet
-    Private ReadOnly ed As TextBox
-
-    Public Sub New()
-        ResetSettings()
-        frm = StartForm()
-        g = frm.mrsMEISAI
-        frm.ActiveControl = g
-        ed = Find(Of TextBox)(g)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        frm.Close()
-        frm.Dispose()
-    End Sub
-
-    ' Types into the active cell and leaves it with Enter.
-    Private Sub Typed(strText As String, ParamArray answers() As Action(Of Form))
-        ed.Text = strText
-        Press(ed, Keys.Enter, answers)
-    End Sub
-
-    ' Pixel of record r: the JAN cell (second line, first column) or the row header.
-    Private Function JanY(r As Integer) As Integer
-        Return 40 + 44 * r + 30
-    End Function
+    Inherits FormTest
 
     <Fact>
     Public Sub TypedCode_FillsRow_AddsStarRow_ShowsPrint()

@@ -1,42 +1,26 @@
 Imports System.IO
-Imports GrapeCity.Win.ElTabelle
 
 ' Jobs 10 to 12: print position, print, preview.
 Public Class PrintTests
-    Implements IDisposable
+    Inherits FormTest
 
-    Private frm As frmOT0310
-    Private g As MultiRowSheet
-    Private ed As TextBox
     Private ReadOnly strPrinted As String = LabelDir & "printed.txt"
     Private ReadOnly strHosei As String = Application.StartupPath & "/INI/OT0310_ﾗﾍﾞﾙ印刷.xml"
 
     Public Sub New()
-        ResetSettings()
         File.Delete(strPrinted)
-        Start()
     End Sub
 
-    Private Sub Start()
-        frm = StartForm()
-        g = frm.mrsMEISAI
-        frm.ActiveControl = g
-        ed = Find(Of TextBox)(g)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        frm.Close()
-        frm.Dispose()
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         File.Delete(strHosei)
     End Sub
 
     ' Two rows typed: rice ball (row 0) and lunch box with a long name (row 1).
     Private Sub TwoRows()
-        ed.Text = "4901234567894"
-        Press(ed, Keys.Enter)
-        Click(g, 60, 40 + 44 + 30)
-        ed.Text = "4500000000018"
-        Press(ed, Keys.Enter)
+        Typed("4901234567894")
+        Click(g, 60, JanY(1))
+        Typed("4500000000018")
     End Sub
 
     Private Function Printed() As String
