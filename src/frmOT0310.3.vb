@@ -364,6 +364,14 @@ Partial Public Class frmOT0310
                 Dim strErr As String = "ファイルの内容が不正です。" _
                         & " 処理を中止します。"
                 MessageBox.Show(strErr, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Else
+                ' As after a typed row or an extract, the rows read can be printed at once.
+                btn09.Visible = True
+                btn12.Visible = True
+                lbl09.Visible = True
+                lbl12.Visible = True
+                lbl抽出件数.Text = (Me.mrsMEISAI.MaxMRows - 1).ToString("#,##0")
+                lbl選択件数.Text = lbl抽出件数.Text
 
             End If
 

@@ -83,7 +83,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Public Sub CsvImport_FillsGrid_BadFileRefused()
+    Public Sub CsvImport_FillsGrid_RowsPrint_BadFileRefused()
         Dim strCsv As String = Path.GetTempPath & "ot0310.csv"
         Dim openFile As Func(Of String, Action(Of Form)) =
             Function(p) Sub(f)
@@ -95,6 +95,13 @@ Public Class GridTests
         Assert.Equal(3, g.MaxMRows)
         Assert.Equal({"4901234567894", "おにぎり 鮭", "2", "4500000000018", "5", "*"},
                      {g(0, "JAN").Text, g(0, "NM").Text, g(0, "MAISUU").Text, g(1, "JAN").Text, g(1, "MAISUU").Text, g.RowHeaders(2, 0, 0).Caption})
+        ' on a fresh screen the rows read can be printed at once
+        Assert.Equal({"2", "2"}, {frm.lbl選択件数.Text, frm.lbl抽出件数.Text})
+        File.Delete(LabelDir & "printed.txt")
+        Press(ed, Keys.F12, Yes)
+        Dim s As String = File.ReadAllText(LabelDir & "printed.txt")
+        Assert.Matches("CODE=4901234567894[^\[]*発行枚数=2\r?\n", s)
+        Assert.Matches("CODE=4500000000018[^\[]*発行枚数=5\r?\n", s)
         File.WriteAllText(strCsv, "1" & vbCrLf, SJIS)
         Press(ed, Keys.F5, openFile(strCsv), Ok)
         Assert.Equal({"ファイルの内容が不正です。 処理を中止します。"}, Messages)
