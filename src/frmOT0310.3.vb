@@ -350,8 +350,8 @@ Partial Public Class frmOT0310
 
         If Me.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
-            ' The grid is cleared before the file is read, so it stays empty when the CSV content
-            ' is rejected.
+            ' The grid is cleared before the file is read, so when the CSV content is rejected it
+            ' holds only the rows read before the rejected line.
             With Me.mrsMEISAI
                 .MaxMRows = 0
                 System.Windows.Forms.Application.DoEvents()
@@ -644,7 +644,8 @@ Partial Public Class frmOT0310
 
         If blnCount Then
             ' With blnCount the whole column list built above is thrown away and the query only
-            ' counts rows, so both calls share the same FROM and WHERE text.
+            ' counts rows, so both calls share the same FROM and WHERE text; only the full query
+            ' is ordered.
             strSQL = " select count(*)"
         End If
 
@@ -684,7 +685,9 @@ Partial Public Class frmOT0310
         strSQL = strSQL & "  and C.KAISYA = B.KAISYA(+)"
         strSQL = strSQL & "  and C.JAN    = B.JAN(+)"
 
-        strSQL = strSQL & " order by S_DATE, GYO "
+        If blnCount = False Then
+            strSQL = strSQL & " order by S_DATE, GYO "
+        End If
 
 
         Return strSQL

@@ -213,6 +213,7 @@ Partial Public Class frmOT0310
 
                 Catch ex As Exception
                     GetCsvData = False
+                    Exit Do
                 End Try
 
             Loop
@@ -854,6 +855,7 @@ Partial Public Class frmOT0310
                         mrsMEISAI.ActiveCellKey = "MAISUU"
                         e.Handled = True
                     End If
+                    frmSelect.Dispose()
 
                 End If
 

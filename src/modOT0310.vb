@@ -440,8 +440,6 @@ Friend Module modOT0310
 
         If strMSG <> "" Then
             If blnChk_Cancel = False Then
-                ' Whichever message was set above, the dialog shows the check-digit text.
-                strMSG = "商品コードのチェックディジット エラー"
                 MessageBox.Show(strMSG, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End If
@@ -480,10 +478,10 @@ Friend Module modOT0310
                 '先頭をセット
                 strREC(0) = encSJIS.GetString(strWk, 0, intBYTE)
 
-                ' A trailing "・" is taken as the sign that the cut fell inside a two-byte
-                ' character. The cut then moves back one byte, and the flag carries that byte into
-                ' the second line.
-                If strREC(0).EndsWith(C_KUTEN) = True Then
+                ' A trailing "・" that takes more than intBYTE bytes is the sign that the cut fell
+                ' inside a two-byte character; a real "・" ending at the cut fits. The cut then
+                ' moves back one byte, and the flag carries that byte into the second line.
+                If strREC(0).EndsWith(C_KUTEN) = True AndAlso encSJIS.GetByteCount(strREC(0)) > intBYTE Then
                     strREC(0) = encSJIS.GetString(strWk, 0, intBYTE - 1)
                     intChrOrFlag = 1
                 End If

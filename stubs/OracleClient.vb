@@ -1,6 +1,7 @@
 ' Stand-in for System.Data.OracleClient: no Oracle server or client can be had here.
 ' It hands every call on to MariaDB (through MySqlConnector) with the session's sql_mode set to
-' ORACLE, so that NVL, SYSDATE, TO_CHAR and DUAL work as the program writes them. Oracle's
+' ORACLE, so that NVL, SYSDATE, TO_CHAR and DUAL work as the program writes them, and to
+' ONLY_FULL_GROUP_BY, so that a count mixed with plain columns fails as it does in Oracle. Oracle's
 ' "(+)" outer join is turned into a LEFT JOIN and ':name' binds into '@name'.
 Imports System.Data.Common
 Imports System.Text.RegularExpressions
@@ -37,7 +38,7 @@ Namespace System.Data.OracleClient
 
         Public Sub Open()
             mcnn.Open()
-            Using cmd As New MySqlCommand("SET SESSION sql_mode='ORACLE'", mcnn)
+            Using cmd As New MySqlCommand("SET SESSION sql_mode='ORACLE,ONLY_FULL_GROUP_BY'", mcnn)
                 cmd.ExecuteNonQuery()
             End Using
         End Sub

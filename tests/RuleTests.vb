@@ -30,6 +30,7 @@ Public Class RuleTests
     Public Sub ShelfNameSplitAtShiftJisBytes()
         Assert.Equal({"特選和風幕の内弁当大盛りご", "飯付き"}, GetByteCutStr12("特選和風幕の内弁当大盛りご飯付き", 26))
         Assert.Equal({"ABCDEFGHIJKLMNOPQRSTUVWXY", "あい"}, GetByteCutStr12("ABCDEFGHIJKLMNOPQRSTUVWXYあい", 26))
+        Assert.Equal({"ABCDEFGHIJKLMNOPQRSTUVWX・", "あ"}, GetByteCutStr12("ABCDEFGHIJKLMNOPQRSTUVWX・あ", 26))
         Assert.Equal({"おにぎり 鮭", ""}, GetByteCutStr12("おにぎり 鮭", 26))
     End Sub
 End Class
