@@ -1,4 +1,0 @@
-Partial Class frmOT0310
-    Inherits System.Windows.Forms.Form
-
-End Class
