@@ -605,24 +605,24 @@ Partial Public Class frmOT0310
         Dim strDENPFrom, strDENPTo As String
         Dim strONDOFrom, strONDOTo As String
 
-        Dim lngWork As Integer
+        Dim intWork As Integer
 
         ' Each bound is converted to an integer before it is joined into the SQL, so only a
         ' number's digits reach the query text.
-        lngWork = fncCheck_CInt(txtSDateFrom.Text)
-        strSDateFrom = lngWork.ToString
-        lngWork = fncCheck_CInt(txtSDateTo.Text)
-        strSDateTo = lngWork.ToString
+        intWork = fncCheck_CInt(txtSDateFrom.Text)
+        strSDateFrom = intWork.ToString
+        intWork = fncCheck_CInt(txtSDateTo.Text)
+        strSDateTo = intWork.ToString
 
-        lngWork = fncCheck_CInt(txtDenpFrom.Text)
-        strDENPFrom = lngWork.ToString
-        lngWork = fncCheck_CInt(txtDenpTo.Text)
-        strDENPTo = lngWork.ToString
+        intWork = fncCheck_CInt(txtDenpFrom.Text)
+        strDENPFrom = intWork.ToString
+        intWork = fncCheck_CInt(txtDenpTo.Text)
+        strDENPTo = intWork.ToString
 
-        lngWork = fncCheck_CInt(txtOndoFrom.Text)
-        strONDOFrom = lngWork.ToString
-        lngWork = fncCheck_CInt(txtOndoTo.Text)
-        strONDOTo = lngWork.ToString
+        intWork = fncCheck_CInt(txtOndoFrom.Text)
+        strONDOFrom = intWork.ToString
+        intWork = fncCheck_CInt(txtOndoTo.Text)
+        strONDOTo = intWork.ToString
 
         strSQL = strSQL & " select "
         strSQL = strSQL & "   NVL(C.S_DATE , 0 ) as S_DATE  "

@@ -167,14 +167,14 @@ Partial Public Class frmOT0310
 
             Dim strDatas As String
 
-            Dim lngCnt As Integer = 0
+            Dim intCnt As Integer = 0
             Dim strJan As String = ""
             Dim strSuuryou As String
             Dim strMaisuu As String = ""
             strSuuryou = ""
             strDatas = ""
 
-            ' lngCnt is the grid row being filled. Each accepted line adds one row, so a blank
+            ' intCnt is the grid row being filled. Each accepted line adds one row, so a blank
             ' input row marked "*" always stays last.
             Do While Not MyReader.EndOfData
                 Try
@@ -187,29 +187,29 @@ Partial Public Class frmOT0310
                     strSuuryou = Val(currentRow(0)).ToString
                     strMaisuu = Val(currentRow(2)).ToString
 
-                    strDatas = fncCell_JAN(lngCnt, strJan, strSuuryou)
+                    strDatas = fncCell_JAN(intCnt, strJan, strSuuryou)
 
                     ' An empty result or "未登録" is accepted, and an unregistered code is still
                     ' loaded with that name. Any other text stops the whole import, and rows
                     ' already loaded stay in the grid.
                     If strDatas = "" Then   'OK
                     ElseIf strDatas = "未登録" Then   'OK
-                        mrsMEISAI(lngCnt, "NM").Value = "未登録"
+                        mrsMEISAI(intCnt, "NM").Value = "未登録"
                     Else
                         MessageBox.Show(strDatas & " 処理を中止します", "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         GetCsvData = False
                         Exit Do
                     End If
 
-                    mrsMEISAI(lngCnt, "JAN").Value = strJan
-                    mrsMEISAI(lngCnt, "MAISUU").Value = strMaisuu
+                    mrsMEISAI(intCnt, "JAN").Value = strJan
+                    mrsMEISAI(intCnt, "MAISUU").Value = strMaisuu
 
                     ' Row headers are numbered from 1, so grid row 0 shows "1".
-                    mrsMEISAI.RowHeaders(lngCnt, 0, 0).Caption = (lngCnt + 1).ToString
+                    mrsMEISAI.RowHeaders(intCnt, 0, 0).Caption = (intCnt + 1).ToString
 
                     mrsMEISAI.MaxMRows += 1
                     mrsMEISAI.RowHeaders(mrsMEISAI.MaxMRows - 1, 0, 0).Caption = "*"
-                    lngCnt += 1
+                    intCnt += 1
 
                 Catch ex As Exception
                     GetCsvData = False
@@ -370,7 +370,7 @@ Partial Public Class frmOT0310
         Dim Col_Black As Color = Color.Black    'Function_黒文字<詳細><表示更新>
         Dim Col_Green As Color = Color.FromArgb(40, 255, 40)
         Dim Col_Orange As Color = Color.FromArgb(255, 130, 00)
-        Dim Col_Ponk As Color = Color.FromArgb(255, 00, 130)    ''表示更新'<戻る>
+        Dim Col_Pink As Color = Color.FromArgb(255, 00, 130)    ''表示更新'<戻る>
         Dim Col_Blue As Color = Color.FromArgb(00, 130, 255)
         Dim Col_Gray As Color = Color.FromArgb(235, 235, 235)    'Function_黒文字<詳細><表示更新>
         Dim Col_LiteGreen As Color = Color.FromArgb(190, 255, 190)   'Navy        Grape-City paleGreen
@@ -629,7 +629,7 @@ Partial Public Class frmOT0310
     ''' The message is chosen by control Name. A renamed control falls through and leaves the
     ''' previous message shown.
     ''' </summary>
-    Private Sub txtSiire_To_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtMaisuu.GotFocus, txtTenpo.GotFocus, btn11.GotFocus, cboLayout.GotFocus, cboPrinter.GotFocus, txtSEIZOU.GotFocus, txtSDateFrom.GotFocus, txtSDateTo.GotFocus, txtDenpTo.GotFocus, txtDenpFrom.GotFocus, txtOndoFrom.GotFocus, txtOndoTo.GotFocus, chkCut.GotFocus, chk総額.GotFocus
+    Private Sub ctl_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtMaisuu.GotFocus, txtTenpo.GotFocus, btn11.GotFocus, cboLayout.GotFocus, cboPrinter.GotFocus, txtSEIZOU.GotFocus, txtSDateFrom.GotFocus, txtSDateTo.GotFocus, txtDenpTo.GotFocus, txtDenpFrom.GotFocus, txtOndoFrom.GotFocus, txtOndoTo.GotFocus, chkCut.GotFocus, chk総額.GotFocus
         Dim strName As String
 
         strName = CType(sender, Control).Name
@@ -713,7 +713,7 @@ Partial Public Class frmOT0310
     '　　機能：マルチロー・アイテムに対して値を設定するメソッド
     '　　備考：
     '----------------------------------------------------------------------
-    Private Sub mrsSITZM_CellNotify(ByVal sender As Object, ByVal e As MCellNotifyEventArgs) Handles mrsMEISAI.CellNotify
+    Private Sub mrsMEISAI_CellNotify(ByVal sender As Object, ByVal e As MCellNotifyEventArgs) Handles mrsMEISAI.CellNotify
         Dim intRow As Integer
         intRow = mrsMEISAI.ActiveMRowIndex
 
@@ -750,7 +750,7 @@ Partial Public Class frmOT0310
     '　　機能：マルチロー・アイテムに対して入力がセットされる前（Focusを得た）に設定するMessage1をセットする
     '　　備考：
     '----------------------------------------------------------------------
-    Private Sub mrsSITZM_EnterEdit(ByVal sender As Object, ByVal e As MEnterEditEventArgs) Handles mrsMEISAI.EnterEdit
+    Private Sub mrsMEISAI_EnterEdit(ByVal sender As Object, ByVal e As MEnterEditEventArgs) Handles mrsMEISAI.EnterEdit
         Dim strWk As String
         strWk = mrsMEISAI.ActiveCellKey
 
@@ -805,7 +805,7 @@ Partial Public Class frmOT0310
     '　　機能：マルチロー・アイテムに対してKeyDown時の設定項目
     '　　備考：
     '----------------------------------------------------------------------
-    Private Sub mrsSITZM_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles mrsMEISAI.KeyDown
+    Private Sub mrsMEISAI_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles mrsMEISAI.KeyDown
         Dim intRow As Integer
         intRow = mrsMEISAI.ActiveMRowIndex
         ' The index is below 0 while the column headers have focus.

@@ -8,22 +8,22 @@ Partial Public Class frmOT0310
     End Structure
 
     Private Sub mrsMEISAI_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mrsMEISAI.DoubleClick
-        Dim Click_PosX1_mrsGENKANRI As Boolean
+        Dim Click_PosX1_mrsJAN As Boolean
         If mrsMEISAI.MaxMRows > 0 Then
             If mrsMEISAI.ActiveCellKey = "JAN" Then
-                Click_PosX1_mrsGENKANRI = True
+                Click_PosX1_mrsJAN = True
             Else
-                Click_PosX1_mrsGENKANRI = False
+                Click_PosX1_mrsJAN = False
             End If
         Else
-            Click_PosX1_mrsGENKANRI = False
+            Click_PosX1_mrsJAN = False
         End If
 
         ' The selection window opens only for a double-click on the JAN column that falls between
         ' the two stored x positions. mintMouseX is taken from the last MouseDown.
-        If Click_PosX1_mrsGENKANRI = True And mintPosX1_mrsJAN < mintMouseX And mintMouseX < mintPosX2_mrsJAN Then
-            Dim args As New frmSYOHN_SELECT.mFrmSYOHN_SELECT
-            With args
+        If Click_PosX1_mrsJAN = True And mintPosX1_mrsJAN < mintMouseX And mintMouseX < mintPosX2_mrsJAN Then
+            Dim frmSelect As New frmSYOHN_SELECT.mFrmSYOHN_SELECT
+            With frmSelect
                 .CommDB = gobjCommDB
 
                 .mintInKaisya = gintIni会社
@@ -33,19 +33,19 @@ Partial Public Class frmOT0310
                 .mblnTaxMode = False
                 .mintSyohnTenpoLock = gintSyohnTenpoLock
             End With
-            args.ShowDialog()
+            frmSelect.ShowDialog()
             Me.Refresh()
-            If args.mblnOutFlag Then
+            If frmSelect.mblnOutFlag Then
                 ' The flag makes the following LeaveCell validate the picked code. Focus then
                 ' moves to the count.
                 mblnFromSelectWindow = True
-                mrsMEISAI.ActiveCell.Text = args.mudtOutSYOHN(0).lngCD.ToString
+                mrsMEISAI.ActiveCell.Text = frmSelect.mudtOutSYOHN(0).lngCD.ToString
                 mrsMEISAI.ActiveCellKey = "MAISUU"
             End If
         End If
     End Sub
 
-    Private Sub mrsSITZM_LeaveCell(ByVal sender As Object, ByVal e As GrapeCity.Win.ElTabelle.MLeaveCellEventArgs) Handles mrsMEISAI.LeaveCell
+    Private Sub mrsMEISAI_LeaveCell(ByVal sender As Object, ByVal e As GrapeCity.Win.ElTabelle.MLeaveCellEventArgs) Handles mrsMEISAI.LeaveCell
         Dim L_Index As Integer
         Dim blnMaeValue As Boolean
         Dim intRet As Integer
@@ -70,7 +70,7 @@ Partial Public Class frmOT0310
         mblnFromSelectWindow = False
     End Sub
 
-    Private Sub mrsSITZM_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles mrsMEISAI.Validated
+    Private Sub mrsMEISAI_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles mrsMEISAI.Validated
         Dim blnMaeValue As Boolean
         Dim L_Index As Integer
 
@@ -327,7 +327,7 @@ Partial Public Class frmOT0310
     ''*              strRet="YYYY/MM/DD":正
     ''*********************************************************************************
     Public Function fcCheckDate(ByVal strValue As String) As String
-        Dim intTeno As Integer
+        Dim intDate As Integer
         Dim strRet As String
         Dim strToday As String
 
@@ -343,20 +343,20 @@ Partial Public Class frmOT0310
         ' taking the century from today. 7 digits take only the first digit of the year.
         Select Case Len(tmpDate)
             Case 1, 2 '数値が１または２桁の場合
-                intTeno = CInt(strToday.Substring(0, 6)) * 100 + CInt(tmpDate)
+                intDate = CInt(strToday.Substring(0, 6)) * 100 + CInt(tmpDate)
             Case 3, 4 '数値が３または４桁の場合
-                intTeno = CInt(strToday.Substring(0, 4)) * 10000 + CInt(tmpDate)
+                intDate = CInt(strToday.Substring(0, 4)) * 10000 + CInt(tmpDate)
             Case 5, 6 '数値が５または６桁の場合
-                intTeno = CInt(strToday.Substring(0, 2)) * 1000000 + CInt(tmpDate)
+                intDate = CInt(strToday.Substring(0, 2)) * 1000000 + CInt(tmpDate)
             Case 7 '数値が７桁の場合
-                intTeno = CInt(strToday.Substring(0, 1)) * 10000000 + CInt(tmpDate)
+                intDate = CInt(strToday.Substring(0, 1)) * 10000000 + CInt(tmpDate)
             Case 8 '数値が８桁の場合
-                intTeno = CInt(tmpDate)
+                intDate = CInt(tmpDate)
         End Select
 
         '日付として存在しない日付は表示しない。
-        If IsDate(Format(intTeno, "####/##/##")) Then
-            strRet = Format(intTeno, "####/##/##")
+        If IsDate(Format(intDate, "####/##/##")) Then
+            strRet = Format(intDate, "####/##/##")
 
             Return strRet
         Else
@@ -379,18 +379,18 @@ Partial Public Class frmOT0310
         Dim intPort As Integer = 1
         Dim strLabel_Path As String
         Dim lstItemName As List(Of String)
-        Dim blnRet10 As Boolean
+        Dim blnManual As Boolean
 
         strLabel_Path = Application.StartupPath & "\Label\"
 
-        blnRet10 = False
+        blnManual = False
         lstItemName = New List(Of String)
         Dim intTotal As Integer = fncCheck_CInt(lbl選択件数.Text)
 
         intTotalCNT = 0     '出力カウント初期化
 
         'ラベル出力データの基本情報取得（部店名、部店住所情報）
-        If CheckPrint(blnRet10, blnTestPrint) = False Then Return
+        If CheckPrint(blnManual, blnTestPrint) = False Then Return
 
         Me.lblAddr.Text = fncGetNM_MyTable(gdtbTENPOaddr, fncCheck_CInt(Me.txtTenpo.Text))
         'プリンター設定項目とレイアウトファイル設定(ORENG型) --------------------------------

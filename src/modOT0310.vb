@@ -473,21 +473,21 @@ Friend Module modOT0310
                 strREC(0) = strDATA
             Else
 
-                Dim strWk As Byte() = encSJIS.GetBytes(strDATA)
+                Dim bytWk As Byte() = encSJIS.GetBytes(strDATA)
 
                 '先頭をセット
-                strREC(0) = encSJIS.GetString(strWk, 0, intBYTE)
+                strREC(0) = encSJIS.GetString(bytWk, 0, intBYTE)
 
                 ' A trailing "・" that takes more than intBYTE bytes is the sign that the cut fell
                 ' inside a two-byte character; a real "・" ending at the cut fits. The cut then
                 ' moves back one byte, and the flag carries that byte into the second line.
                 If strREC(0).EndsWith(C_KUTEN) = True AndAlso encSJIS.GetByteCount(strREC(0)) > intBYTE Then
-                    strREC(0) = encSJIS.GetString(strWk, 0, intBYTE - 1)
+                    strREC(0) = encSJIS.GetString(bytWk, 0, intBYTE - 1)
                     intChrOrFlag = 1
                 End If
 
                 '二行目をセット
-                strREC(1) = encSJIS.GetString(strWk, intBYTE - intChrOrFlag, intCHK - intBYTE + intChrOrFlag)
+                strREC(1) = encSJIS.GetString(bytWk, intBYTE - intChrOrFlag, intCHK - intBYTE + intChrOrFlag)
 
             End If
 
