@@ -541,7 +541,6 @@ Partial Public Class frmOT0310
 
         strSQL = fncMakePrintSQL(True)
 
-        Dim intDtaStartRow As Integer = -1
 
         Dim strErr As String = ""
 

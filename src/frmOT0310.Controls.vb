@@ -112,7 +112,6 @@ Partial Public Class frmOT0310
 #End Region
 
     Public Function CheckPrint(ByVal blnManual As Boolean, Optional ByVal blnTestPrint As Boolean = False) As Boolean
-        Dim intRetCd As Integer
         Dim strErrMsg As String
         Dim strMsg As String
         strErrMsg = ""
@@ -232,10 +231,8 @@ Partial Public Class frmOT0310
     '----------------------------------------------------------------------
     Private Function fncReadMyIni(ByVal strFileName As String) As Integer
 
-        Dim MyIni As HoseiIni             '補正値
         Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(HoseiIni))
 
-        Dim stFileInfo As System.IO.FileInfo
         Dim sReader As System.IO.StreamReader
         Dim MyEncoding As System.Text.Encoding
         MyEncoding = System.Text.Encoding.GetEncoding("Shift_JIS")
@@ -246,11 +243,8 @@ Partial Public Class frmOT0310
                     MyEncoding)
 
         Try
-            Dim obj As Object
             'XmlSerializerオブジェクトをデシリアライズする
-            obj = serializer.Deserialize(sReader)
-            Dim targetIni As HoseiIni
-            targetIni = DirectCast(obj, HoseiIni)
+            Dim targetIni As HoseiIni = DirectCast(serializer.Deserialize(sReader), HoseiIni)
 
             ' Val gives 0 for text that is not numeric, so a damaged value becomes a zero offset
             ' rather than an error. For example, "1.5" becomes 1.5 and "abc" becomes 0.
@@ -308,7 +302,6 @@ Partial Public Class frmOT0310
     '　　機能：Initパネル部品の設定処理
     '----------------------------------------------------------------------
     Private Sub subInit_HeadPanel()
-        Dim strMessage As String = ""
 
         With CntHP
             .mcntHP_Init()
@@ -471,7 +464,6 @@ Partial Public Class frmOT0310
     Private Sub SetPrinterDrivers(ByVal strFindPrinter As String _
                                 , ByVal cbo As ComboBox)
 
-        Dim ps As New System.Drawing.Printing.PrinterSettings
         For Each prtName As String In _
                 System.Drawing.Printing.PrinterSettings.InstalledPrinters
             ' This is a case-sensitive substring match. An empty search string matches every

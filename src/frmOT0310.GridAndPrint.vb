@@ -46,10 +46,8 @@ Partial Public Class frmOT0310
     End Sub
 
     Private Sub mrsMEISAI_LeaveCell(ByVal sender As Object, ByVal e As GrapeCity.Win.ElTabelle.MLeaveCellEventArgs) Handles mrsMEISAI.LeaveCell
-        Dim L_Index As Integer
         Dim blnMaeValue As Boolean
         Dim intRet As Integer
-        L_Index = mrsMEISAI.ActiveMRowIndex
         blnMaeValue = False
 
         ' A move to the previous cell sets blnMaeValue and passes unchecked; any other move, or a
@@ -187,7 +185,6 @@ Partial Public Class frmOT0310
         strSQL = ""
 
         Dim drSelect As System.Data.OracleClient.OracleDataReader
-        Dim bln_CloseNeed As Boolean
 
         With gobjSYOHN
             '************
@@ -236,7 +233,6 @@ Partial Public Class frmOT0310
         strSQL = strSQL & "  and B.JAN = " & CLng(strJan).ToString
         strSQL = strSQL & "  and B.DELDATE = 0"
 
-        bln_CloseNeed = False
         drSelect = Nothing
         Try
             With gobjCommDB.mcmdMate
@@ -505,7 +501,6 @@ Partial Public Class frmOT0310
         Dim dec単価 As Decimal
         Dim strArrData() As String
         Dim ret As Integer
-        Dim RetNo As Integer
 
         '新しいレイアウトである商品棚ラベル（ｑループラス）のためのAdd
         Dim intMatch As Integer = MLmeControl1.LayoutFile.IndexOf("棚")
@@ -601,8 +596,7 @@ Partial Public Class frmOT0310
                 ' A field name the code does not know fails the whole row with -1. PrintExecute
                 ' then reports the layout error and stops.
                 Case Else
-                    RetNo = -1
-                    Return RetNo
+                    Return -1
             End Select
 
             '値を指定

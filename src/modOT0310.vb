@@ -457,7 +457,6 @@ Friend Module modOT0310
 
         Dim strREC As String() = {"", ""}
 
-        Dim intWk As Integer
         Dim encSJIS As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
 
         ' In VB, a string compared with "=" to Nothing is also equal when it is "", so both inputs
