@@ -55,7 +55,7 @@ Partial Public Class frmOT0310
         ' If startup fails, End stops the whole application, not just this form.
         If fncStartMain() = False Then End
 
-        Dim strLabelPath As String = Application.StartupPath & "\Label"
+        Dim strLabelPath As String = Application.StartupPath & C_DIR_LABEL
         ' The Label folder is created so the layout list and the CSV dialog always have a folder
         ' to open.
         If My.Computer.FileSystem.DirectoryExists(strLabelPath) = False Then
@@ -75,7 +75,7 @@ Partial Public Class frmOT0310
     End Sub
 
     Private Sub frmOT0310_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
-        Dim strLabelPath As String = Application.StartupPath & "\Label"
+        Dim strLabelPath As String = Application.StartupPath & C_DIR_LABEL
 
         Call CntHP.mcntHP_Disp()
 
@@ -340,7 +340,7 @@ Partial Public Class frmOT0310
         'ＣＳＶ取込　F5
 
         With OpenFileDialog1
-            .InitialDirectory = Application.StartupPath & "\Label"
+            .InitialDirectory = Application.StartupPath & C_DIR_LABEL
             .Filter = _
                 "txt files (*.csv;*.txt)|*.csv;*.txt|All files (*.*)|*.*"
             .FileName = ""

@@ -192,8 +192,8 @@ Partial Public Class frmOT0310
                     ' loaded with that name. Any other text stops the whole import, and rows
                     ' already loaded stay in the grid.
                     If strDatas = "" Then   'OK
-                    ElseIf strDatas = "未登録" Then   'OK
-                        mrsMEISAI(intCnt, "NM").Value = "未登録"
+                    ElseIf strDatas = C_NM_NG Then   'OK
+                        mrsMEISAI(intCnt, "NM").Value = C_NM_NG
                     Else
                         MessageBox.Show(strDatas & " 処理を中止します", "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         GetCsvData = False
@@ -361,15 +361,15 @@ Partial Public Class frmOT0310
     Private Sub Init_FuncPanel()
         Dim Col_Transparent As Color = Color.Transparent   '透明
         Dim Col_Black As Color = Color.Black    'Function_黒文字<詳細><表示更新>
-        Dim Col_Green As Color = Color.FromArgb(40, 255, 40)
-        Dim Col_Orange As Color = Color.FromArgb(255, 130, 00)
-        Dim Col_Pink As Color = Color.FromArgb(255, 00, 130)    ''表示更新'<戻る>
-        Dim Col_Blue As Color = Color.FromArgb(00, 130, 255)
-        Dim Col_Gray As Color = Color.FromArgb(235, 235, 235)    'Function_黒文字<詳細><表示更新>
-        Dim Col_LiteGreen As Color = Color.FromArgb(190, 255, 190)   'Navy        Grape-City paleGreen
-        Dim Col_LiteYello As Color = Color.FromArgb(255, 255, 190)  'olive       Grape-City paleYello2
-        Dim Col_LitePink As Color = Color.FromArgb(255, 190, 255)  'purple       Grape-City paleMagenta
-        Dim Col_LiteBlue As Color = Color.FromArgb(190, 255, 255)  'teal       Grape-City paleCyan2
+        Dim Col_Green As Color = gcolF全選択
+        Dim Col_Orange As Color = gcolF全解除
+        Dim Col_Pink As Color = gcolF削除    ''表示更新'<戻る>
+        Dim Col_Blue As Color = gcolF印字
+        Dim Col_Gray As Color = gcolBフリー    'Function_黒文字<詳細><表示更新>
+        Dim Col_LiteGreen As Color = gcolB新規   'Navy        Grape-City paleGreen
+        Dim Col_LiteYello As Color = gcolB変更  'olive       Grape-City paleYello2
+        Dim Col_LitePink As Color = gcolB削除  'purple       Grape-City paleMagenta
+        Dim Col_LiteBlue As Color = gcolB印字  'teal       Grape-City paleCyan2
 
         With Me
 

@@ -107,8 +107,8 @@ Partial Public Class frmOT0310
                     Msg = fncCell_JAN(L_Index, mrsMEISAI.ActiveCell.Text, txtTenpo.Text)
                     ' An unknown or deleted code is written into the name column and rejected
                     ' without a message box.
-                    If Msg = "未登録" Then
-                        mrsMEISAI(L_Index, "NM").Value = "未登録"
+                    If Msg = C_NM_NG Then
+                        mrsMEISAI(L_Index, "NM").Value = C_NM_NG
                         Return -1
                     ElseIf Msg <> "" Then
                         If mblnChk_Cancel = False Then
@@ -195,11 +195,11 @@ Partial Public Class frmOT0310
             .mudtSYOHN(0).mintTENPO = intTENPO
             .mudtSYOHN(0).mlngCD = CLng(strJan)
             If .fnc商品_get = False Then
-                Return "未登録"
+                Return C_NM_NG
             End If
             ' A product with a nonzero DELDATE is treated the same as one that does not exist.
             If .mudtSYOHN(0).mintDELDATE <> 0 Then
-                Return "未登録"
+                Return C_NM_NG
             End If
 
             mrsMEISAI(intMRow, "NM").Value = .mudtSYOHN(0).mstrNM
@@ -377,7 +377,7 @@ Partial Public Class frmOT0310
         Dim lstItemName As List(Of String)
         Dim blnManual As Boolean
 
-        strLabel_Path = Application.StartupPath & "\Label\"
+        strLabel_Path = Application.StartupPath & C_DIR_LABEL & "\"
 
         blnManual = False
         lstItemName = New List(Of String)
