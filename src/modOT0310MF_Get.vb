@@ -1,4 +1,4 @@
-Module modOT00310MF_Get
+Module modOT0310MF_Get
     Public Const C_NM_NG As String = "未登録"            ' 名称なしメッセージ定数
     ''' <summary>
     ''' 担当者名称のDataTable
