@@ -42,6 +42,7 @@ Partial Public Class frmOT0310
                 mrsMEISAI.ActiveCell.Text = frmSelect.mudtOutSYOHN(0).lngCD.ToString
                 mrsMEISAI.ActiveCellKey = "MAISUU"
             End If
+            frmSelect.Dispose()
         End If
     End Sub
 
